@@ -12,4 +12,11 @@ Module connection
         Return New MySqlConnection("user id=root;server=localhost;persistsecurityinfo=True;database=dbtbi;SslMode=none")
     End Function
 
+    Public Sub SetParams(ByVal ParamArray values() As Object)
+        cmd.Parameters.Clear()
+        For i As Integer = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+    End Sub
+
 End Module

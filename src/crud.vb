@@ -99,7 +99,7 @@ terminate:
                 .Fill(dt)
 
 
-                If dt.Rows.Count >= 0 Then
+                If dt.Rows.Count > 0 Then
                     Select Case CaseResult
                         Case "evalcheck"
                             Dim infoTest = dt.Rows(0)("IDNO")
@@ -185,7 +185,7 @@ terminate:
                     End Select
                 Else
                     Select Case CaseResult
-                        Case "Login"
+                        Case "login"
                             MessageBox.Show("Invalid ID")
                         Case "add"
                             MessageBox.Show("Your Data Has not Been added")

@@ -1,0 +1,4 @@
+Public Class frmeval
+    Inherits Form
+
+End Class

@@ -1,0 +1,5 @@
+Public Class frmteacher
+    Inherits Form
+
+    Friend WithEvents TextBox1, TextBox2 As New TextBox
+End Class

@@ -1,0 +1,47 @@
+Imports DrabeTec.My.MyProject
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Drives the real forms against MariaDB. A timer on the test's thread answers each message box and keeps its text,
+' and runs Pending inside the dialog that the next click opens.
+Public MustInherit Class FormTest
+    Implements IDisposable
+    Protected ReadOnly Messages As New List(Of String)
+    Protected Pending As Action
+    Private WithEvents Ticker As New Timer With {.Interval = 100}
+
+    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                f.Close()
+            End If
+        Next
+        Dim stepNow = Pending
+        Pending = Nothing
+        If stepNow IsNot Nothing Then Forms.MainForm.BeginInvoke(stepNow)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ticker.Stop()
+    End Sub
+
+    Protected Function Started() As DrabeTec.MainForm
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        Ticker.Start()
+        Forms.MainForm.Show()
+        Return Forms.MainForm
+    End Function
+
+    Protected Sub AdminLogin(ByVal name As String, ByVal password As String)
+        Pending = Sub()
+                      Forms.frmadminlogin.TextBox1.Text = name
+                      Forms.frmadminlogin.TextBox2.Text = password
+                      Forms.frmadminlogin.btnLogin.PerformClick()
+                      Forms.frmadminlogin.Close()
+                  End Sub
+        Forms.MainForm.logad.PerformClick()
+    End Sub
+End Class
