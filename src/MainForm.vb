@@ -3,7 +3,7 @@ Public Class MainForm
 
     Friend WithEvents ToolStrip1 As New ToolStrip
     Friend WithEvents tsbtnManage As New ToolStripDropDownButton With {.Text = "Manage"}
-    Friend WithEvents tsbtnSched As New ToolStripButton With {.Text = "Schedules"}
+    Friend WithEvents tsbtnSched As New ToolStripButton("Schedules", Nothing, Sub() tblschedule.Show())
     Friend WithEvents tsbtneval As New ToolStripButton With {.Text = "Evaluation results"}
     Friend WithEvents Label1 As New Label With {.Location = New Point(12, 40), .AutoSize = True}
     Friend WithEvents logad As New Button With {.Text = "Admin login", .Location = New Point(12, 70), .Width = 110}
@@ -14,6 +14,9 @@ Public Class MainForm
         Text = "DrabeTec teacher evaluation"
         ClientSize = New Size(400, 120)
         ToolStrip1.Items.AddRange({tsbtnManage, tsbtnSched, tsbtneval})
+        tsbtnManage.DropDownItems.Add("Students", Nothing, Sub() frmaddstudent.Show())
+        tsbtnManage.DropDownItems.Add("Teachers", Nothing, Sub() frmteacher.Show())
+        tsbtnManage.DropDownItems.Add("Accounts", Nothing, Sub() frmaccount.Show())
         Controls.AddRange({ToolStrip1, Label1, logad, cymebex, logout})
     End Sub
 

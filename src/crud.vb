@@ -221,7 +221,7 @@ terminate:
                         obj.Rows.Add(dbReader(0), dbReader(1), dbReader(2), dbReader(3), dbReader(4))
 
                     Case "addteacher"
-                        obj.Rows.Add(dbReader(0), dbReader(1), dbReader(2), )
+                        obj.Rows.Add(dbReader(0), dbReader(1), dbReader(2))
 
                     Case "addaccount"
                         obj.Rows.Add(dbReader(0), dbReader(1), dbReader(2), dbReader(3))

@@ -44,4 +44,15 @@ Public MustInherit Class FormTest
                   End Sub
         Forms.MainForm.logad.PerformClick()
     End Sub
+
+    ' The grid's row whose second cell holds the value, or Nothing.
+    Protected Function Row(ByVal grid As DataGridView, ByVal value As String) As DataGridViewRow
+        Return grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(1).Value) = value)
+    End Function
+
+    ' Selects the row as a user's click on it does.
+    Protected Sub Click(ByVal row As DataGridViewRow)
+        row.DataGridView.CurrentCell = row.Cells(1)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(row.DataGridView, {New DataGridViewCellEventArgs(1, row.Index)})
+    End Sub
 End Class

@@ -49,6 +49,7 @@ Public Class LoginTests
         Assert.Equal("Logged in as Student", main.Label1.Text)
         Assert.True(Forms.frmeval.Visible)
         Assert.False(Forms.frmstudentlogin.Visible)
+        myDelete("DELETE FROM students WHERE IDNO = @p0")
     End Sub
 
     <Fact>
