@@ -4,7 +4,7 @@ Public Class MainForm
     Friend WithEvents ToolStrip1 As New ToolStrip
     Friend WithEvents tsbtnManage As New ToolStripDropDownButton With {.Text = "Manage"}
     Friend WithEvents tsbtnSched As New ToolStripButton("Schedules", Nothing, Sub() tblschedule.Show())
-    Friend WithEvents tsbtneval As New ToolStripButton With {.Text = "Evaluation results"}
+    Friend WithEvents tsbtneval As New ToolStripButton("Evaluation results", Nothing, Sub() frmresult.Show())
     Friend WithEvents Label1 As New Label With {.Location = New Point(12, 40), .AutoSize = True}
     Friend WithEvents logad As New Button With {.Text = "Admin login", .Location = New Point(12, 70), .Width = 110}
     Friend WithEvents cymebex As New Button With {.Text = "Student login", .Location = New Point(130, 70), .Width = 110}

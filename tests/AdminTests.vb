@@ -3,12 +3,6 @@ Imports DrabeTec.My.MyProject
 Public Class AdminTests
     Inherits FormTest
 
-    Private Function AsAdmin() As DrabeTec.MainForm
-        Dim main = Started()
-        AdminLogin("admin", "admin")
-        Return main
-    End Function
-
     <Fact>
     Sub StudentIsAddedUpdatedAndDeletedAndCanLogIn()
         Dim main = AsAdmin()

@@ -45,9 +45,15 @@ Public MustInherit Class FormTest
         Forms.MainForm.logad.PerformClick()
     End Sub
 
-    ' The grid's row whose second cell holds the value, or Nothing.
-    Protected Function Row(ByVal grid As DataGridView, ByVal value As String) As DataGridViewRow
-        Return grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(1).Value) = value)
+    Protected Function AsAdmin() As DrabeTec.MainForm
+        Dim main = Started()
+        AdminLogin("admin", "admin")
+        Return main
+    End Function
+
+    ' The grid's row whose cell in the column (the second one unless named) holds the value, or Nothing.
+    Protected Function Row(ByVal grid As DataGridView, ByVal value As String, Optional ByVal column As Integer = 1) As DataGridViewRow
+        Return grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(column).Value) = value)
     End Function
 
     ' Selects the row as a user's click on it does.
