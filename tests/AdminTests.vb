@@ -21,9 +21,7 @@ Public Class AdminTests
         f.btnUpdate.PerformClick()
         Assert.Equal("Lim", Row(f.DataGridView1, id).Cells(3).Value)
         main.logout.PerformClick()
-        main.cymebex.PerformClick()
-        Forms.frmstudentlogin.TextBox1.Text = id
-        Forms.frmstudentlogin.btnLogin.PerformClick()
+        StudentLogin(id)
         Assert.Equal(id, studid)
         Click(Row(f.DataGridView1, id))
         f.btnDelete.PerformClick()

@@ -23,9 +23,8 @@ Public Class EvalTests
     <Fact>
     Sub StudentRatesEachScheduleOnce()
         Dim name = Seeded()
-        Started().cymebex.PerformClick()
-        Forms.frmstudentlogin.TextBox1.Text = name
-        Forms.frmstudentlogin.btnLogin.PerformClick()
+        Started()
+        StudentLogin(name)
         Dim f = Forms.frmeval
         Assert.Equal(name, Assert.Single(f.DataGridView1.Rows.Cast(Of DataGridViewRow)).Cells(2).Value)
         For Each question As DataGridViewRow In f.DataGridView2.Rows

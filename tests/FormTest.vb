@@ -45,6 +45,12 @@ Public MustInherit Class FormTest
         Forms.MainForm.logad.PerformClick()
     End Sub
 
+    Protected Sub StudentLogin(ByVal id As String)
+        Forms.MainForm.cymebex.PerformClick()
+        Forms.frmstudentlogin.TextBox1.Text = id
+        Forms.frmstudentlogin.btnLogin.PerformClick()
+    End Sub
+
     Protected Function AsAdmin() As DrabeTec.MainForm
         Dim main = Started()
         AdminLogin("admin", "admin")

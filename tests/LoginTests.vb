@@ -40,9 +40,7 @@ Public Class LoginTests
         Dim id = "L" & Now.Ticks
         SetParams(id, "Ana", "Cruz", 7)
         myInsert("INSERT INTO students (IDNO, FNAME, LNAME, GRADE) VALUES (@p0, @p1, @p2, @p3)")
-        main.cymebex.PerformClick()
-        Forms.frmstudentlogin.TextBox1.Text = id
-        Forms.frmstudentlogin.btnLogin.PerformClick()
+        StudentLogin(id)
         Assert.Equal({"You are now login"}, Messages)
         Assert.Equal(id, studid)
         Assert.Equal(7, studgrade)
@@ -54,10 +52,8 @@ Public Class LoginTests
 
     <Fact>
     Sub UnknownStudentIsToldInvalidId()
-        Dim main = Started()
-        main.cymebex.PerformClick()
-        Forms.frmstudentlogin.TextBox1.Text = "nobody"
-        Forms.frmstudentlogin.btnLogin.PerformClick()
+        Started()
+        StudentLogin("nobody")
         Assert.Equal({"Invalid ID"}, Messages)
         Assert.Equal("", studid)
     End Sub
