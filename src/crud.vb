@@ -15,6 +15,7 @@ Module crud
                 .Connection = con
                 .CommandText = sql
                 result = cmd.ExecuteNonQuery()
+                con.Close()
                 If result = 0 Then
                     Return False
                 End If
@@ -26,7 +27,7 @@ Module crud
         Return True
 terminate:
         con.Close()
-        Return True
+        Return False
     End Function
     Public Function myDelete(ByVal sql As String) As Boolean
         Dim status As Boolean = True
@@ -39,6 +40,7 @@ terminate:
                 .Connection = con
                 .CommandText = sql
                 result = cmd.ExecuteNonQuery()
+                con.Close()
                 If result = 0 Then
                     Return False
                 End If
@@ -50,7 +52,7 @@ terminate:
         Return True
 terminate:
         con.Close()
-        Return True
+        Return False
     End Function
     Public Function myUpdate(ByVal sql As String) As Boolean
         Dim status As Boolean = True
@@ -63,6 +65,7 @@ terminate:
                 .Connection = con
                 .CommandText = sql
                 result = cmd.ExecuteNonQuery()
+                con.Close()
                 If result = 0 Then
                     Return False
                 End If
@@ -74,7 +77,7 @@ terminate:
         Return True
 terminate:
         con.Close()
-        Return True
+        Return False
     End Function
     Public Sub mySelectQuery(ByVal sql As String)
         con.Close()

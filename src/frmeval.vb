@@ -28,11 +28,12 @@ Public Class frmeval
         If getsvalue() > 0 Then
             MessageBox.Show("You have already evaluated this schedule")
         Else
+            Dim added = True
             For Each question As DataGridViewRow In DataGridView2.Rows
                 SetParams(studid, schedule, question.Cells(0).Value, question.Cells(2).Value)
-                myInsert("INSERT INTO evaluations (IDNO, sched_id, quest_id, rating) VALUES (@p0, @p1, @p2, @p3)")
+                added = myInsert("INSERT INTO evaluations (IDNO, sched_id, quest_id, rating) VALUES (@p0, @p1, @p2, @p3)") And added
             Next
-            MessageBox.Show("Your evaluation has been added")
+            If added Then MessageBox.Show("Your evaluation has been added")
         End If
     End Sub
 End Class

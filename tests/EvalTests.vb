@@ -27,12 +27,13 @@ Public Class EvalTests
         StudentLogin(name)
         Dim f = Forms.frmeval
         Assert.Equal(name, Assert.Single(f.DataGridView1.Rows.Cast(Of DataGridViewRow)).Cells(2).Value)
+        f.btnSubmit.PerformClick() ' Blank ratings are refused: "Column 'rating' cannot be null", and nothing is added.
         For Each question As DataGridViewRow In f.DataGridView2.Rows
             question.Cells(2).Value = 5
         Next
         f.btnSubmit.PerformClick()
         f.btnSubmit.PerformClick()
-        Assert.Equal({"You are now login", "Your evaluation has been added", "You have already evaluated this schedule"}, Messages)
+        Assert.Equal({"You are now login", "Your evaluation has been added", "You have already evaluated this schedule"}, Messages.Where(Function(m) Not m.Contains("'rating'")))
         SetParams(name)
         mySelectQuery("SELECT COUNT(*) FROM evaluations WHERE IDNO = @p0 AND rating = 5")
         Assert.Equal(CLng(f.DataGridView2.Rows.Count), getsvalue())
