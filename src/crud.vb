@@ -292,8 +292,8 @@ terminate:
     Public Sub myreporting(rptsql As String, rptname As String)
         dt = New DataTable
         Try
-            connect.Open()
-            cmd.Connection = connect()
+            con.Close()
+            cmd.Connection = con
             cmd.CommandText = rptsql
             da.SelectCommand = cmd
             da.Fill(dt)
@@ -301,6 +301,7 @@ terminate:
 
             If Not System.IO.File.Exists(rptpath) Then
                 MsgBox("Unable to locate file")
+                Exit Sub
             End If
             Dim rpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument()
             rpt.Load(rptpath)

@@ -54,11 +54,16 @@ Public Class EvalTests
         Dim reports = IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "Reports")
         IO.Directory.CreateDirectory(reports)
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "rptresult.rpt"), IO.Path.Combine(reports, "rptresult.rpt"), True)
+        Dim connections = "SELECT COUNT(*) FROM information_schema.PROCESSLIST"
+        mySelectQuery(connections)
+        Dim open = getsvalue()
         Try
             Forms.frmresult.btnPrint.PerformClick()
         Finally
             IO.Directory.Delete(reports, True)
         End Try
+        mySelectQuery(connections)
+        Assert.Equal(open, getsvalue())
         Dim report As Data.DataTable = Forms.frmprint.CrystalReportViewer1.ReportSource.Table
         Assert.True(Forms.frmprint.Visible)
         Assert.Equal(3.5, CDbl(report.Select("name = '" & name & "'")(0)("average")))
