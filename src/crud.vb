@@ -200,7 +200,7 @@ terminate:
             End With
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -245,7 +245,7 @@ terminate:
             Loop
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
         con.Close()
     End Sub
@@ -267,7 +267,7 @@ terminate:
                 da.Dispose()
             End With
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Public Sub PrintReport(ByVal query As String, ByVal FilePath As String, ByVal ReportViewer As CrystalDecisions.Windows.Forms.CrystalReportViewer)
@@ -311,7 +311,7 @@ terminate:
                 .Show()
             End With
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
