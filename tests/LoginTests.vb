@@ -31,6 +31,8 @@ Public Class LoginTests
     Sub WrongPasswordLeavesButtonsDisabled()
         Dim main = Started()
         AdminLogin("admin", "wrong")
+        AdminLogin("admin", "ADMIN")
+        Assert.Empty(Messages)
         Assert.False(main.tsbtnManage.Enabled Or main.logout.Visible)
     End Sub
 
