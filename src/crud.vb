@@ -173,7 +173,7 @@ terminate:
                                 If .TextBox1.Text = dt.Rows(0)("username") And .TextBox2.Text = dt.Rows(0)("password") Then
                                     If dt.Rows(0)("user_type") = "Administrator" Then
                                         MainForm.logad.Visible = False
-                                        MainForm.cymebex.Visible = False
+                                        MainForm.logstudent.Visible = False
                                         MainForm.logout.Visible = True
 
                                         MainForm.tsbtneval.Enabled = True

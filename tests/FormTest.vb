@@ -46,7 +46,7 @@ Public MustInherit Class FormTest
     End Sub
 
     Protected Sub StudentLogin(ByVal id As String)
-        Forms.MainForm.cymebex.PerformClick()
+        Forms.MainForm.logstudent.PerformClick()
         Forms.frmstudentlogin.TextBox1.Text = id
         Forms.frmstudentlogin.btnLogin.PerformClick()
     End Sub

@@ -7,7 +7,7 @@ Public Class LoginTests
     Sub StartShowsNobodyLoggedIn()
         Dim main = Started()
         Assert.Equal("Nobody is logged in", main.Label1.Text)
-        Assert.True(main.logad.Visible And main.cymebex.Visible)
+        Assert.True(main.logad.Visible And main.logstudent.Visible)
         Assert.False(main.logout.Visible)
         Assert.False(main.tsbtnManage.Enabled Or main.tsbtnSched.Enabled Or main.tsbtneval.Enabled)
     End Sub
@@ -17,12 +17,12 @@ Public Class LoginTests
         Dim main = Started()
         AdminLogin("admin", "admin")
         Assert.Equal("Logged in as Administrator", main.Label1.Text)
-        Assert.False(main.logad.Visible Or main.cymebex.Visible)
+        Assert.False(main.logad.Visible Or main.logstudent.Visible)
         Assert.True(main.logout.Visible)
         Assert.True(main.tsbtnManage.Enabled And main.tsbtnSched.Enabled And main.tsbtneval.Enabled)
         main.logout.PerformClick()
         Assert.Equal("Nobody is logged in", main.Label1.Text)
-        Assert.True(main.logad.Visible And main.cymebex.Visible)
+        Assert.True(main.logad.Visible And main.logstudent.Visible)
         Assert.False(main.logout.Visible Or main.tsbtnManage.Enabled Or main.tsbtnSched.Enabled Or main.tsbtneval.Enabled)
         Assert.Equal("", Username & UserId & userType)
     End Sub
