@@ -5,10 +5,7 @@ Module crud
     Public DbDataReader As MySqlDataReader
 
     Public Function myInsert(ByVal sql As String) As Boolean
-        Dim status As Boolean = True
-        If status Then
-            con.Close()
-        End If
+        con.Close()
         Try
             con.Open()
             With cmd
@@ -30,10 +27,7 @@ terminate:
         Return False
     End Function
     Public Function myDelete(ByVal sql As String) As Boolean
-        Dim status As Boolean = True
-        If status Then
-            con.Close()
-        End If
+        con.Close()
         Try
             con.Open()
             With cmd
@@ -55,10 +49,7 @@ terminate:
         Return False
     End Function
     Public Function myUpdate(ByVal sql As String) As Boolean
-        Dim status As Boolean = True
-        If status Then
-            con.Close()
-        End If
+        con.Close()
         Try
             con.Open()
             With cmd
@@ -205,13 +196,7 @@ terminate:
 
     End Sub
     Public Sub LoadData(ByVal obj As Object, ByVal caseswitch As String)
-        Dim status As Boolean = True
-        Dim cx As Integer = 1
-        Dim px As Integer = 100
-
-        If status Then
-            con.Close()
-        End If
+        con.Close()
         Try
             con.Open()
             dbReader = cmd.ExecuteReader
